@@ -97,7 +97,7 @@ Module EarthCheckMod
         r = GetPrivateProfileString(ApName, KeyName, Defaults, sBuf, Len(sBuf), Filename)
 
         ' Keeps only the text before the first null the API wrote.
-        GetIni = Left$(sBuf, InStr(sBuf, Chr$(0)) - 1)
+        GetIni = Left$(sBuf, InStr(sBuf, Chr(0)) - 1)
 
     End Function
 
