@@ -195,6 +195,7 @@ Partial Class EarthChecker
         Me.Controls.Add(Me.PictureBox1)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "EarthChecker"
+        Me.ShowInTaskbar = False
         Me.Text = "EarthChecker"
         Me.TaskMenu.ResumeLayout(False)
         Me.PicMenu.ResumeLayout(False)

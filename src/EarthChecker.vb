@@ -137,7 +137,9 @@ Public Class EarthChecker
         MailDataFile = GetAppPath() & "\system\mdat\"
         MailGetData = GetAppPath() & "\system\mdat\"
         EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
-        GLOBEFILEPATH = GetAppPath() & "\system\globe\"
+        ' New Bitmap opens the frame files outside the framework's file streams, where Mono maps no
+        ' backslashes; Windows takes slashes as well.
+        GLOBEFILEPATH = GetAppPath() & "/system/globe/"
         DownloadMailData = GetAppPath() & "\system\mdat\malheader.dat"
         MAILGETDLLPATH = GetAppPath() & "\system\dll\"
         ' The BASP21 DLLs are copied into the system directory only when they are missing there.
