@@ -453,7 +453,7 @@ Public Class EarthChecker_Mail
                     ' Only the @@@ header line of a kept message is written back. Lines between
                     ' <mHEAD> and that line are not copied.
                     PrintLine(1, "<mHEAD>")
-                    PrintLine(1, st & DelFrom)
+                    PrintLine(1, st)
                     LoopCnt = 0
                     Do
                         st = LineInput(2)
