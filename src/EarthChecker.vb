@@ -174,6 +174,9 @@ Public Class EarthChecker
 
         Me.Visible = True
         Application.DoEvents()
+        ' Mono raises no Activated where no window manager activates the shown globe; the first
+        ' activation's timer setup runs here then, and FirstFlg keeps it to once.
+        Call Form1_Activated(Me, e)
         PicCnt = 1
 
         ' Tray icon files are read from system\ico. A missing file throws from Load.
