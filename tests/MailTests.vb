@@ -13,23 +13,26 @@ Public Class MailTests
     End Sub
 
     ''' <summary>An account the server refuses, Alice with two mails, Bob on APOP with one.</summary>
-    Private Function StartWithMail() As EarthChecker
+    Private Function StartWithMail(Optional ByVal system As String = "") As EarthChecker
         Server.Deliver("alice", "Taro <taro@example.com>", "=?ISO-2022-JP?B?GyRCJUYlOSVIGyhC?=", "first")
         Server.Deliver("alice", "hanako@example.com", "link", "see http://example.com/x")
         Server.Deliver("bob", "Carol <carol@example.com>", "plain", "hello")
-        WriteIni(Account(1, "Refused", "alice", "wrong") & Account(2, "Alice", "alice", "secret") & Account(3, "Bob", "bob", "apop-secret", "1"))
+        WriteIni(Account(1, "Refused", "alice", "wrong") & Account(2, "Alice", "alice", "secret") & Account(3, "Bob", "bob", "apop-secret", "1"), system)
         Return StartMain()
     End Function
 
     <Fact>
     Public Sub CheckRecordsNewMailPerAccountAndPopsTheGlobeUp()
-        Dim main As EarthChecker = StartWithMail()
+        Dim sound As String = Wav()
+        Dim main As EarthChecker = StartWithMail("Beep=1" & vbCrLf & "Audio=" & sound & vbCrLf)
 
         Assert.Equal({0, 2, 1}, {Records("Refused"), Records("Alice"), Records("Bob")})
         Assert.Contains("@@@テスト@@@Taro <taro@example.com>", File.ReadAllText(Mdat & "Alice.dat"))
         Assert.Contains("user=<bob>, method=APOP", File.ReadAllText(Pop3Server.Root & "dovecot.log"))
         Assert.True(main.Timer1.Enabled)
         Assert.Equal(Screen.PrimaryScreen.Bounds.Height - (main.Height + 40), main.Top)
+        Dim player As Media.SoundPlayer = main.GetType().GetField("player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
+        Assert.Equal(sound, player.SoundLocation)
 
         main.今すぐチェックRToolStripMenuItem.PerformClick()
         Assert.Equal(2, Records("Alice"))

@@ -86,11 +86,29 @@ Public Module Support
         End Using
     End Function
 
-    ''' <summary>The INI: no sound, no periodic check within a test, then the given lines.</summary>
+    ''' <summary>The INI: the given [System] lines, which come first and so win, then no sound and no
+    ''' periodic check within a test, then the accounts.</summary>
     Public Sub WriteIni(ByVal accounts As String, Optional ByVal system As String = "")
-        File.WriteAllText(Ini, "[System]" & vbCrLf & "Beep=0" & vbCrLf & "CheckTimer=3600" & vbCrLf & system &
+        File.WriteAllText(Ini, "[System]" & vbCrLf & system & "Beep=0" & vbCrLf & "CheckTimer=3600" & vbCrLf &
                                "[ACOUNT]" & vbCrLf & accounts)
     End Sub
+
+    ''' <summary>A short silent wav file.</summary>
+    Public Function Wav() As String
+        Dim path As String = AppDir & "/system/beep.wav"
+        Using w As New BinaryWriter(File.Create(path))
+            w.Write("RIFF".ToCharArray())
+            w.Write(36 + 800)
+            w.Write("WAVEfmt ".ToCharArray())
+            For Each value As Integer In {16, &H10001, 8000, 8000, &H80001}
+                w.Write(value)
+            Next
+            w.Write("data".ToCharArray())
+            w.Write(800)
+            w.Write(Enumerable.Repeat(CByte(128), 800).ToArray())
+        End Using
+        Return path
+    End Function
 
     Public Function Account(ByVal n As Integer, ByVal name As String, ByVal user As String, ByVal pass As String,
                             Optional ByVal apop As String = "0") As String
