@@ -9,7 +9,7 @@ Public Class EarthChecker_S
     'フォームロード処理
     Private Sub EarthChecker_S_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '初期化設定ファイル(ini)のパス設定
-        EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
+        EARTHCHECKINI = EarthChecker.GetAppPath() & "\system\_eChecker.ini"
         '画面の表示位置設定
         SetFormPoint()
         'システム設定の表示
@@ -42,13 +42,6 @@ Public Class EarthChecker_S
         '画面を閉じる
         Me.Close()
     End Sub
-
-    '＜概要＞
-    'アプリケーションのパス取得
-    Public Shared Function GetAppPath() As String
-        Return System.IO.Path.GetDirectoryName( _
-        System.Reflection.Assembly.GetExecutingAssembly.Location)
-    End Function
 
     '＜概要＞
     'フォームのロケーション設定
