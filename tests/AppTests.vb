@@ -83,6 +83,23 @@ Public Class AppTests
     End Sub
 
     <Fact>
+    Public Sub WithUnDispTheGlobeSlidesAwayAfterUnDispTimerSeconds()
+        WriteIni("", "StartingChk=0" & vbCrLf & "UnDisp=1" & vbCrLf & "UnDispTimer=2" & vbCrLf)
+        Dim main As EarthChecker = StartMain()
+        main.地球儀を閉じるCToolStripMenuItem1.PerformClick()
+        main.地球儀を閉じるCToolStripMenuItem1.PerformClick()
+        Dim shown As Date = Now
+        Assert.True(main.Visible)
+
+        While main.Visible And Now < shown.AddSeconds(10)
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.False(main.Visible)
+        Assert.InRange((Now - shown).TotalSeconds, 1.5, 6)
+    End Sub
+
+    <Fact>
     Public Sub ExitHidesTheTrayIconAndClosesTheProgram()
         WriteIni("", "StartingChk=0" & vbCrLf)
         Dim main As EarthChecker = StartMain()
