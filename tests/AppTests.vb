@@ -33,8 +33,12 @@ Public Class AppTests
                 Threading.Thread.Sleep(200)
             End While
             Dim second As Process = Launch()
-            Run("xdotool", "mousemove --window " & WaitForWindow("OK") & " 5 5 click 1")
-            Assert.True(second.WaitForExit(20000))
+            Dim ok As String = WaitForWindow("OK")
+            For attempt As Integer = 1 To 4
+                Run("xdotool", "mousemove --window " & ok & " 5 5 click 1")
+                If second.WaitForExit(5000) Then Exit For
+            Next
+            Assert.True(second.HasExited)
             Assert.False(first.HasExited)
         Finally
             first.Kill()
