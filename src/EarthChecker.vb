@@ -115,6 +115,7 @@ Public Class EarthChecker
         If UBound(System.Diagnostics.Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0 Then
             dlg.ShowDialog()
             dlg.Close()
+            NotifyIcon1.Visible = False
             Application.Exit()
             Me.Close()
             End
