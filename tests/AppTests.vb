@@ -26,6 +26,9 @@ Public Class AppTests
     Public Sub SecondStartShowsTheNoticeAndEnds()
         WriteIni("", "StartingChk=0" & vbCrLf)
         File.WriteAllText(Mdat & "emptied.at.start", "")
+        ' A tray as in the README's start: a docked icon that is still shown at the end keeps the
+        ' second process from ending.
+        Dim tray As Process = Process.Start("trayer", "--edge bottom")
         Dim first As Process = Launch()
         Try
             Dim until As Date = Now.AddSeconds(30)
@@ -34,14 +37,12 @@ Public Class AppTests
             End While
             Dim second As Process = Launch()
             Dim ok As String = WaitForWindow("OK")
-            For attempt As Integer = 1 To 4
-                Run("xdotool", "mousemove --window " & ok & " 5 5 click 1")
-                If second.WaitForExit(5000) Then Exit For
-            Next
-            Assert.True(second.HasExited)
+            Run("xdotool", "mousemove --window " & ok & " 5 5 click 1")
+            Assert.True(second.WaitForExit(5000))
             Assert.False(first.HasExited)
         Finally
             first.Kill()
+            tray.Kill()
         End Try
     End Sub
 
