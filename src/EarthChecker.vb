@@ -97,7 +97,7 @@ Public Class EarthChecker
     Private Sub FormPointProcMain()
         System.Threading.Thread.Sleep(500)
         Dim screenSize As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
-        Me.Left = screenSize.Width - (Me.Width + 15)
+        Me.Left = screenSize.Right - (Me.Width + 15)
 
         Dim ScnSizH As Integer
         ScnSizH = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
@@ -682,7 +682,7 @@ Public Class EarthChecker
         ' Blocks the UI thread for half a second after the form is shown off-screen.
         System.Threading.Thread.Sleep(500)
         Dim screenSize As Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
-        Me.Left = screenSize.Width - (Me.Width + 15)
+        Me.Left = screenSize.Right - (Me.Width + 15)
 
         Dim ScnSizH As Integer
         ' Target Top. Example: screen height 1080 and globe size 70 give 1080 - 110 = 970, so the

@@ -679,8 +679,8 @@ Public Class EarthChecker_Mail
     ''' </summary>
     Private Sub SetFormPoint()
         Dim mainDisplay As System.Drawing.Rectangle = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea
-        Me.Left = (mainDisplay.Width - Me.Width) / 2
-        Me.Top = (mainDisplay.Height - Me.Height) / 2
+        Me.Left = mainDisplay.X + (mainDisplay.Width - Me.Width) / 2
+        Me.Top = mainDisplay.Y + (mainDisplay.Height - Me.Height) / 2
     End Sub
 
     ''' <summary>

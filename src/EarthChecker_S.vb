@@ -48,8 +48,8 @@ Public Class EarthChecker_S
     Private Sub SetFormPoint()
         Dim ws As Rectangle
         ws = Screen.PrimaryScreen.WorkingArea
-        Me.Left = (ws.Width - Me.Width) / 2
-        Me.Top = (ws.Height - Me.Height) / 2
+        Me.Left = ws.X + (ws.Width - Me.Width) / 2
+        Me.Top = ws.Y + (ws.Height - Me.Height) / 2
     End Sub
 
     '＜概要＞

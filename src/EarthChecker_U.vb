@@ -207,8 +207,8 @@ Public Class EarthChecker_U
         ws = Screen.PrimaryScreen.WorkingArea
         ' Centres the form on the primary screen's working area. "/" yields a Double that is
         ' converted to Integer with round-half-to-even, e.g. (1366 - 339) / 2 = 513.5 becomes 514.
-        Me.Left = (ws.Width - Me.Width) / 2
-        Me.Top = (ws.Height - Me.Height) / 2
+        Me.Left = ws.X + (ws.Width - Me.Width) / 2
+        Me.Top = ws.Y + (ws.Height - Me.Height) / 2
     End Sub
 
     '＜概要＞

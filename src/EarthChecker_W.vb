@@ -11,8 +11,8 @@ Public Class EarthChecker_W
         Scr = System.Windows.Forms.Screen.PrimaryScreen      '動作中の Screen オブジェクトを取得
         RtCls = Scr.WorkingArea
         ' / gives a Double rounded on assignment: (1920 - 313) / 2 = 803.5 becomes 804.
-        Me.Left = (RtCls.Width - Me.Width) / 2
-        Me.Top = (RtCls.Height - Me.Height) / 2
+        Me.Left = RtCls.X + (RtCls.Width - Me.Width) / 2
+        Me.Top = RtCls.Y + (RtCls.Height - Me.Height) / 2
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Close()

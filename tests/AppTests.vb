@@ -44,6 +44,9 @@ Public Class AppTests
             first.Kill()
             tray.Kill()
         End Try
+        Dim notice As New EarthChecker_W
+        notice.Show()
+        AssertCentred(notice)
     End Sub
 
     ''' <summary>The program as its users start it: mono under the program's name.</summary>
@@ -121,6 +124,7 @@ Public Class AppTests
         WriteIni(Account(1, "Alice", "alice", "secret"), "StartingChk=0" & vbCrLf)
         Dim main As EarthChecker = StartMain()
         WhenShown(Of EarthChecker_U)(Sub(dialog)
+                                         AssertCentred(dialog)
                                          Assert.Equal({"Alice", "127.0.0.1", "alice", "secret", "110"}, {dialog.TextBox1.Text, dialog.TextBox2.Text, dialog.TextBox3.Text, dialog.TextBox4.Text, dialog.TextBox5.Text})
                                          dialog.Button1.PerformClick()
                                          Assert.Equal({"", "", "110"}, {dialog.TextBox1.Text, dialog.TextBox2.Text, dialog.TextBox5.Text})
@@ -154,6 +158,7 @@ Public Class AppTests
         WriteIni("", "StartingChk=0" & vbCrLf)
         Dim main As EarthChecker = StartMain()
         WhenShown(Of EarthChecker_S)(Sub(dialog)
+                                         AssertCentred(dialog)
                                          Assert.Equal({"70", "3600"}, {dialog.TextBox1.Text, dialog.TextBox3.Text})
                                          Assert.False(dialog.CheckBox1.Checked)
                                          Assert.False(dialog.CheckBox2.Checked)

@@ -31,6 +31,7 @@ Public Class MailTests
         Assert.Contains("user=<bob>, method=APOP", File.ReadAllText(Pop3Server.Root & "dovecot.log"))
         Assert.True(main.Timer1.Enabled)
         Assert.Equal(Screen.PrimaryScreen.Bounds.Height - (main.Height + 40), main.Top)
+        Assert.Equal(Screen.PrimaryScreen.WorkingArea.Right - (main.Width + 15), main.Left)
         Dim player As Media.SoundPlayer = main.GetType().GetField("player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
         Assert.Equal(sound, player.SoundLocation)
 
@@ -50,6 +51,7 @@ Public Class MailTests
     Public Sub ListShowsTheMailsAndAClickShowsAndMarksOne()
         Dim main As EarthChecker = StartWithMail()
         WhenShown(Of EarthChecker_Mail)(Sub(list)
+                                            AssertCentred(list)
                                             Dim tree As TreeNode = list.TreeView1.Nodes(0)
                                             Assert.Equal({"受信メール一覧(3)", "Refused(0)", "Alice(2)", "Bob(1)"}, {tree.Text, tree.Nodes(0).Text, tree.Nodes(1).Text, tree.Nodes(2).Text})
                                             Dim rows As ListViewItem() = list.ListView1.Items.Cast(Of ListViewItem)().ToArray()

@@ -143,6 +143,15 @@ Public Module Support
                                    {e.GetType()}, Nothing).Invoke(target, {e})
     End Sub
 
+    ''' <summary>The form stands in the middle of the working area, which tests/run sets apart from a
+    ''' taskbar on the left and at the top.</summary>
+    Public Sub AssertCentred(ByVal form As Form)
+        Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
+        Assert.Equal(New Point(40, 30), area.Location)
+        Assert.InRange(form.Left - (area.X + (area.Width - form.Width) / 2), -1, 1)
+        Assert.InRange(form.Top - (area.Y + (area.Height - form.Height) / 2), -1, 1)
+    End Sub
+
     Public Function Records(ByVal account As String) As Integer
         Return File.ReadAllLines(Mdat & account & ".dat").Count(Function(l) l = "<mHEAD>")
     End Function
