@@ -912,11 +912,10 @@ Public Class EarthChecker
                 GetMailCnt1 = 1
             End If
 
-            ' A counter beyond count+1 is pulled back to the count. Example: counter 8 with 5
-            ' messages gives 5, so message 5 is fetched again. A counter of exactly count+1
-            ' fetches nothing.
+            ' A counter beyond count+1 (messages deleted on the server) is pulled back to count+1,
+            ' which fetches nothing. Example: counter 8 with 5 messages gives 6.
             If GetMailCnt1 > MailCnt + 1 Then
-                GetMailCnt1 = MailCnt
+                GetMailCnt1 = MailCnt + 1
             End If
             'Receive all of the mail bodys
             For i = GetMailCnt1 To MailCnt
@@ -1010,7 +1009,7 @@ Public Class EarthChecker
             End If
 
             If GetMailCnt2 > MailCnt + 1 Then
-                GetMailCnt2 = MailCnt
+                GetMailCnt2 = MailCnt + 1
             End If
 
             'Receive all of the mail bodys
@@ -1092,7 +1091,7 @@ Public Class EarthChecker
             End If
 
             If GetMailCnt3 > MailCnt + 1 Then
-                GetMailCnt3 = MailCnt
+                GetMailCnt3 = MailCnt + 1
             End If
 
             'Receive all of the mail bodys
@@ -1173,7 +1172,7 @@ Public Class EarthChecker
             End If
 
             If GetMailCnt4 > MailCnt + 1 Then
-                GetMailCnt4 = MailCnt
+                GetMailCnt4 = MailCnt + 1
             End If
 
             'Receive all of the mail bodys
@@ -1254,7 +1253,7 @@ Public Class EarthChecker
             End If
 
             If GetMailCnt5 > MailCnt + 1 Then
-                GetMailCnt5 = MailCnt
+                GetMailCnt5 = MailCnt + 1
             End If
 
             'Receive all of the mail bodys
@@ -1307,6 +1306,8 @@ Public Class EarthChecker
         Do
             'Read bytes of data from the server
             bytesRead = stream.Read(bytes, 0, bytes.Length)
+            ' Read gives 0 only once the server has closed the connection: no more of the reply comes.
+            If bytesRead = 0 Then Throw New ApplicationException("Connection closed")
 
             ' The reply is accumulated in the MemoryStream so the whole reply can be decoded at
             ' once.
@@ -1321,7 +1322,7 @@ Public Class EarthChecker
                 ' No data pending but the line is incomplete, so it keeps reading. The next Read
                 ' blocks until more data arrives or the receive timeout throws.
                 If (Not multiLines OrElse retStr.StartsWith("-ERR")) AndAlso Not retStr.EndsWith(vbCrLf) Then Continue Do
-                If Not multiLines OrElse retStr.EndsWith(vbCrLf & "." & vbCrLf) Then Exit Do
+                If Not multiLines OrElse retStr.StartsWith("-ERR") OrElse retStr.EndsWith(vbCrLf & "." & vbCrLf) Then Exit Do
 
             End If
 

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 
 ''' <summary>Mail check, mail list, delete and Receive1 against the local POP3 server.</summary>
 <Collection("App")>
@@ -112,5 +114,41 @@ Public Class MailTests
         Assert.Equal(4, GetMailCnt1)
         Assert.Null(EarthChecker.Receive1("127.0.0.1", 110, "alice", "wrong", False))
         Assert.Equal(4, GetMailCnt1)
+
+        ' Mails deleted on the server: nothing is fetched again.
+        GetMailCnt1 = 9
+        Assert.Empty(EarthChecker.Receive1("127.0.0.1", 110, "alice", "secret", False))
+        Assert.Equal(4, GetMailCnt1)
     End Sub
+
+    <Fact>
+    Public Sub Receive1EndsOnAnErrorReplyAndOnAClosedConnection()
+        Dim port As Integer = Peer("+OK ready" & vbCrLf, "+OK" & vbCrLf, "+OK" & vbCrLf, "+OK 1 10" & vbCrLf, "-ERR gone" & vbCrLf, "+OK" & vbCrLf)
+        Dim receive As Task(Of String()) = Task.Run(Function() EarthChecker.Receive1("127.0.0.1", port, "alice", "secret", False))
+        Assert.True(receive.Wait(5000))
+        Assert.Empty(receive.Result)
+
+        port = Peer("+OK rea")
+        receive = Task.Run(Function() EarthChecker.Receive1("127.0.0.1", port, "alice", "secret", False))
+        Assert.True(receive.Wait(5000))
+        Assert.Null(receive.Result)
+    End Sub
+
+    ''' <summary>A peer on 127.0.0.1 that sends each reply after a line from the client, the first at
+    ''' once, and closes after the last.</summary>
+    Private Shared Function Peer(ByVal ParamArray replies As String()) As Integer
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        Task.Run(Sub()
+                     Using client As TcpClient = listener.AcceptTcpClient(), reader As New StreamReader(client.GetStream())
+                         For i As Integer = 0 To replies.Length - 1
+                             If i > 0 AndAlso reader.ReadLine() Is Nothing Then Exit For
+                             Dim bytes As Byte() = Text.Encoding.ASCII.GetBytes(replies(i))
+                             client.GetStream().Write(bytes, 0, bytes.Length)
+                         Next
+                     End Using
+                     listener.Stop()
+                 End Sub)
+        Return CType(listener.LocalEndpoint, IPEndPoint).Port
+    End Function
 End Class
