@@ -20,6 +20,8 @@ Public Class EarthChecker
     Dim MailDataFile As String
     Dim EARTHCHECKINI As String
     Dim GLOBEFILEPATH As String
+    ' The receive errors of the running check, one line per account, shown in a balloon at its end.
+    Dim ConnectErr1 As String
     Dim MAILGETDLLPATH As String
     Dim DownloadMailData As String
     Dim MailGetData As String
@@ -342,7 +344,6 @@ Public Class EarthChecker
     Private Sub MailCheckMainProc()
         ' ダウンロード変数
         Dim Icons As Icon
-        Dim ConnectErr1 As String
         Dim Info1 As String
         Dim Info2 As String
         Dim Info3 As String
@@ -374,6 +375,8 @@ Public Class EarthChecker
         Call TaskMenuEnabled(False)
 
         Icons = New Icon(GetAppPath() & "\system\ico\globe_n.ico")
+        ' The icon shown until now is released, as every check replaces it twice.
+        NotifyIcon1.Icon.Dispose()
         NotifyIcon1.Icon = Icons
         Application.DoEvents()
 
@@ -493,6 +496,7 @@ Public Class EarthChecker
         ' Switches the tray icon back to the idle globe, swapped for globe_n at the start of the
         ' check.
         Icons = New Icon(GetAppPath() & "\system\ico\globe_m.ico")
+        NotifyIcon1.Icon.Dispose()
         NotifyIcon1.Icon = Icons
         Application.DoEvents()
 
@@ -517,7 +521,7 @@ Public Class EarthChecker
         MailCnt = 0
 
 
-        Dim HostName As String = mServer
+        Dim HostName As String = mServer & ":" & mPort
         Dim UserID As String = mUser
         Dim PassWord As String = mPass
         MailDataFold = "<" & MailDataFile
@@ -535,12 +539,13 @@ Public Class EarthChecker
         ' How many Mail?
         Dim vLen
         ' A non-array result means nothing was received. GetNewMail is left untouched and 0 is
-        ' returned.
+        ' returned. A text result is RcvMail's error message, kept for the balloon.
         If IsArray(basp3) Then
             For Each vLen In basp3
                 MailCnt = MailCnt + 1
             Next
         Else
+            If basp3 IsNot Nothing Then ConnectErr1 = ConnectErr1 & mName & " : " & basp3 & vbLf
             MailCnt = 0
             Return MailCnt
         End If

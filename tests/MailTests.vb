@@ -14,12 +14,14 @@ Public Class MailTests
         server.Reset()
     End Sub
 
-    ''' <summary>An account the server refuses, Alice with two mails, Bob on APOP with one.</summary>
+    ''' <summary>An account the server refuses, Alice on port 1110 with two mails, Bob on APOP with
+    ''' one.</summary>
     Private Function StartWithMail(Optional ByVal system As String = "") As EarthChecker
         Server.Deliver("alice", "Taro <taro@example.com>", "=?ISO-2022-JP?B?GyRCJUYlOSVIGyhC?=", "first")
         Server.Deliver("alice", "hanako@example.com", "link", "see http://example.com/x")
         Server.Deliver("bob", "Carol <carol@example.com>", "plain", "hello")
-        WriteIni(Account(1, "Refused", "alice", "wrong") & Account(2, "Alice", "alice", "secret") & Account(3, "Bob", "bob", "apop-secret", "1"), system)
+        WriteIni(Account(1, "Refused", "alice", "wrong") & Account(2, "Alice", "alice", "secret") & "Pop_Port_2=1110" & vbCrLf &
+                 Account(3, "Bob", "bob", "apop-secret", "1"), system)
         Return StartMain()
     End Function
 
@@ -31,14 +33,19 @@ Public Class MailTests
         Assert.Equal({0, 2, 1}, {Records("Refused"), Records("Alice"), Records("Bob")})
         Assert.Contains("@@@テスト@@@Taro <taro@example.com>", File.ReadAllText(Mdat & "Alice.dat"))
         Assert.Contains("user=<bob>, method=APOP", File.ReadAllText(Pop3Server.Root & "dovecot.log"))
+        Assert.Contains("Login: user=<alice>, method=PLAIN, lport=1110", File.ReadAllText(Pop3Server.Root & "dovecot.log"))
+        Dim balloon As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType().Name = "BalloonWindow")
+        Assert.StartsWith("Refused : ", balloon.Text)
         Assert.True(main.Timer1.Enabled)
         Assert.Equal(Screen.PrimaryScreen.Bounds.Height - (main.Height + 40), main.Top)
         Assert.Equal(Screen.PrimaryScreen.WorkingArea.Right - (main.Width + 15), main.Left)
         Dim player As Media.SoundPlayer = main.GetType().GetField("player", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
         Assert.Equal(sound, player.SoundLocation)
 
+        Dim shownIcon As Icon = main.NotifyIcon1.Icon
         main.今すぐチェックRToolStripMenuItem.PerformClick()
         Assert.Equal(2, Records("Alice"))
+        Assert.Throws(Of ObjectDisposedException)(Sub() shownIcon.ToBitmap())
 
         Server.Deliver("alice", "Jiro <jiro@example.com>", "third", "new")
         main.今すぐチェックRToolStripMenuItem.PerformClick()

@@ -163,6 +163,9 @@ Public MustInherit Class AppTest
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            ' Mono's NotifyIcon does not join the form's components: the tray icon and its balloon
+            ' are released here, or the icon's finalizer fails at the end of the run.
+            If TypeOf f Is EarthChecker Then CType(f, EarthChecker).NotifyIcon1.Dispose()
             f.Dispose()
         Next
     End Sub

@@ -12,11 +12,12 @@ Imports MimeKit
 Public Class Basp21
 
     ''' <summary>
-    ''' POP3 on port 110 of the server; a password given as "A password" logs in with APOP,
-    ''' any other with USER/PASS. "SAVEALL" saves each message not yet saved in the folder (a
-    ''' leading "&lt;" is dropped) under a name made from user, server and UIDL; "SAVD n" saves
-    ''' message n and deletes it from the server. Returns the saved files' paths as an array, and
-    ''' a value that is not an array when none was saved or the session failed.
+    ''' POP3 on the port that the server names as "server:port", else on 110; a password given as
+    ''' "A password" logs in with APOP, any other with USER/PASS. "SAVEALL" saves each message not
+    ''' yet saved in the folder (a leading "&lt;" is dropped) under a name made from user, server
+    ''' and UIDL; "SAVD n" saves message n and deletes it from the server. Returns the saved files'
+    ''' paths as an array, nothing when none was saved, and the error message when the session
+    ''' failed.
     ''' </summary>
     Public Function RcvMail(ByVal server As String, ByVal user As String, ByVal pass As String,
                             ByVal command As String, ByVal folder As String) As Object
@@ -24,7 +25,8 @@ Public Class Basp21
         Dim dir As String = folder.TrimStart("<"c)
         Try
             Using client As New Pop3Client()
-                client.Connect(server, 110, SecureSocketOptions.None)
+                Dim host As String() = server.Split(":"c)
+                client.Connect(host(0), If(host.Length > 1, CInt(host(1)), 110), SecureSocketOptions.None)
                 client.AuthenticationMechanisms.Clear()
                 If pass.StartsWith("A ") Then
                     pass = pass.Substring(2)
