@@ -152,6 +152,8 @@ Public Class EarthChecker_Mail
             If InStr(st, "<mHEAD>") > 0 Then
                 LoopCnt = 0
                 Do
+                    ' A record cut off by the end of the file is left out.
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "@@@") > 0 Then
                         Exit Do
@@ -183,6 +185,7 @@ Public Class EarthChecker_Mail
 
                 LoopCnt = 0
                 Do
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "<mBODY>") > 0 Then
                         Exit Do
@@ -196,6 +199,7 @@ Public Class EarthChecker_Mail
                 'MailData Write
                 LoopCnt = 0
                 Do
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "</mBODY>") > 0 Then
                         Exit Do
@@ -204,10 +208,9 @@ Public Class EarthChecker_Mail
                         If ViewData = "" Then
                             ViewData = st
                         Else
-                            ' The first line has no break tag. Later lines are joined with vbLf
-                            ' vbCr and each gets "</br>". Example: lines a, b and c give "a",
-                            ' LfCr, "b</br>", LfCr, "c</br>".
-                            ViewData = ViewData & vbLf & vbCr & st & "</br>"
+                            ' Lines are joined with "</br>" and vbLf vbCr. Example: lines a, b and c
+                            ' give "a</br>", LfCr, "b</br>", LfCr, "c".
+                            ViewData = ViewData & "</br>" & vbLf & vbCr & st
                         End If
                         LoopCnt = LoopCnt + 1
                         ' A body longer than 101 lines is cut here. The remaining lines, up to
@@ -301,6 +304,8 @@ Public Class EarthChecker_Mail
             If InStr(st, "<mHEAD>") > 0 Then
                 LoopCnt = 0
                 Do
+                    ' A record cut off by the end of the file is left out.
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "@@@") > 0 Then
                         Exit Do
@@ -328,6 +333,7 @@ Public Class EarthChecker_Mail
 
                 LoopCnt = 0
                 Do
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "<mBODY>") > 0 Then
                         Exit Do
@@ -341,6 +347,7 @@ Public Class EarthChecker_Mail
                 'MailData Write
                 LoopCnt = 0
                 Do
+                    If EOF(1) Then Exit While
                     st = LineInput(1)
                     If InStr(st, "</mBODY>") > 0 Then
                         Exit Do
@@ -349,7 +356,7 @@ Public Class EarthChecker_Mail
                         If ViewData = "" Then
                             ViewData = st
                         Else
-                            ViewData = ViewData & vbLf & vbCr & st & "</br>"
+                            ViewData = ViewData & "</br>" & vbLf & vbCr & st
                         End If
                         LoopCnt = LoopCnt + 1
                         If LoopCnt > 100 Then

@@ -18,7 +18,7 @@ Public Class MailTests
     ''' one.</summary>
     Private Function StartWithMail(Optional ByVal system As String = "") As EarthChecker
         Server.Deliver("alice", "Taro <taro@example.com>", "=?ISO-2022-JP?B?GyRCJUYlOSVIGyhC?=", "first")
-        Server.Deliver("alice", "hanako@example.com", "link", "see http://example.com/x")
+        Server.Deliver("alice", "hanako@example.com", "link", "line one" & vbCrLf & "see http://example.com/x")
         Server.Deliver("bob", "Carol <carol@example.com>", "plain", "hello")
         WriteIni(Account(1, "Refused", "alice", "wrong") & Account(2, "Alice", "alice", "secret") & "Pop_Port_2=1110" & vbCrLf &
                  Account(3, "Bob", "bob", "apop-secret", "1"), system)
@@ -59,6 +59,7 @@ Public Class MailTests
     <Fact>
     Public Sub ListShowsTheMailsAndAClickShowsAndMarksOne()
         Dim main As EarthChecker = StartWithMail()
+        File.AppendAllText(Mdat & "Bob.dat", String.Join(vbLf & vbCr, {"<mHEAD>", "Tue@@@cut@@@x@example.com", "</mHEAD>", "<mBODY>", "cut off"}))
         WhenShown(Of EarthChecker_Mail)(Sub(list)
                                             AssertCentred(list)
                                             Dim tree As TreeNode = list.TreeView1.Nodes(0)
@@ -69,7 +70,7 @@ Public Class MailTests
                                             Dim mail As ListViewItem = rows.Single(Function(row) row.SubItems(1).Text = "link")
                                             mail.Selected = True
                                             Raise(list.ListView1, "OnClick", EventArgs.Empty)
-                                            Assert.Contains("see <a href=""http://example.com/x"">http://example.com/x</a>", File.ReadAllText(Mdat & "View.html"))
+                                            Assert.Contains("line one</br>" & vbLf & vbCr & "see <a href=""http://example.com/x"">http://example.com/x</a>", File.ReadAllText(Mdat & "View.html"))
                                             Assert.Contains("件名:link | 送信元:hanako@example.com", list.ToolStripButton2.Text)
                                             Assert.Contains(File.ReadAllLines(Mdat & "malheader.dat"), Function(line) line.EndsWith("link;|@hanako@example.com;|@Alice"))
                                             Assert.False(mail.Font.Bold)
