@@ -411,8 +411,8 @@ Public Class EarthChecker_Mail
 
     ''' <summary>
     ''' Rewrites the account file without the chosen message. The file is copied to _Del.dat, the
-    ''' original is reopened for Output (which empties it), and the copy is streamed back, leaving
-    ''' out the matching block.
+    ''' copy is opened, the original is reopened for Output (which empties it), and the copy is
+    ''' streamed back, leaving out the matching block.
     ''' </summary>
     Private Sub DelListMailData(ByVal DelAcount As String, ByVal DelTime As String, ByVal DelTitle As String, ByVal DelFrom As String, ByVal DelBody As String)
 
@@ -424,16 +424,16 @@ Public Class EarthChecker_Mail
 
         Call SettingListViewProc()
 
-        ' On Error Resume Next covers the rest of this procedure, so a failed copy, open, read or
-        ' delete does not stop it.
+        ' On Error Resume Next covers the rest of this procedure, so a failed read or delete does
+        ' not stop it. A failed copy or open of the copy leaves the account file as it is.
         On Error Resume Next
         System.IO.File.Copy(MailDataFile & DelAcount & ".dat", MailDataFile & DelAcount & "_Del.dat", True)
 
-        FileOpen(1, MailDataFile & DelAcount & ".dat", OpenMode.Output)
-
         FileOpen(2, MailDataFile & DelAcount & "_Del.dat", OpenMode.Input)
 
-        While Not EOF(2)
+        If Err.Number = 0 Then FileOpen(1, MailDataFile & DelAcount & ".dat", OpenMode.Output)
+
+        While Err.Number = 0 AndAlso Not EOF(2)
             st = LineInput(2)
             If InStr(st, "<mHEAD>") > 0 Then
                 LoopCnt = 0
@@ -747,7 +747,7 @@ Public Class EarthChecker_Mail
         Dim Obj, Rce As Object
         Dim ResCD As Long = 0
         Dim RcvCmd, MailFile, pPass As String
-        Dim pServer As String = mServer
+        Dim pServer As String = mServer & ":" & mPort
         Dim pUser As String = mUser
 
         '** 接続先設定
@@ -763,7 +763,8 @@ Public Class EarthChecker_Mail
 
         Rce = Obj.RcvMail(pServer, pUser, pPass, RcvCmd, MailFile)
 
-        MailDelProc = True
+        ' RcvMail gives back an array only when the message was deleted.
+        MailDelProc = IsArray(Rce)
 
     End Function
 
@@ -904,10 +905,11 @@ Public Class EarthChecker_Mail
         ' Val turns a non-numeric position into 0.
         nNum = CInt(Val(lstItem.SubItems(6).Text))
 
-        ' The server call and the local rewrite both need all four settings to be non-empty.
+        ' The server call needs all four settings to be non-empty, and the local rewrite a
+        ' deletion on the server.
         If stServer <> "" And stUser <> "" And stPass <> "" And stPort <> "" Then
             DelStatus = MailDelProc(stServer, stPort, stUser, stPass, nNum)
-            Call DelListMailData(stUser1, stTime, stTitle, stFrom, stBody)
+            If DelStatus = True Then Call DelListMailData(stUser1, stTime, stTitle, stFrom, stBody)
         End If
 
     End Sub

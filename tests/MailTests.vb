@@ -92,19 +92,39 @@ Public Class MailTests
     Public Sub DeleteRemovesTheMailFromServerAndListAndKeepsTheOthersAsTheyWere()
         Dim main As EarthChecker = StartWithMail()
         WhenShown(Of EarthChecker_Mail)(Sub(list)
+                                            File.WriteAllText(Pop3Server.Root & "dovecot.log", "")
                                             list.ListView1.Items.Cast(Of ListViewItem)().Single(Function(row) row.SubItems(1).Text = "テスト").Selected = True
                                             list.選択中のメールをサーバから削除するToolStripMenuItem.PerformClick()
                                             Assert.Equal("Alice(1)", list.TreeView1.Nodes(0).Nodes(1).Text)
                                             Assert.Equal(2, list.ListView1.Items.Count)
+                                            Assert.Contains("Login: user=<alice>, method=PLAIN, lport=1110", File.ReadAllText(Pop3Server.Root & "dovecot.log"))
+
+                                            ' Refused by the server: the mail stays in the list.
+                                            GlobalAcountPass3 = "wrong"
+                                            DeleteBobs(list)
+                                            Assert.Equal(1, Server.Count("bob"))
+                                            Assert.Equal("Bob(1)", list.TreeView1.Nodes(0).Nodes(2).Text)
+                                            ' Deleted on the server, but the account file cannot be copied: it stays as it was.
+                                            GlobalAcountPass3 = "apop-secret"
+                                            Dim bobs As String = File.ReadAllText(Mdat & "Bob.dat")
+                                            Directory.CreateDirectory(Mdat & "Bob_Del.dat")
+                                            DeleteBobs(list)
+                                            Directory.Delete(Mdat & "Bob_Del.dat", True)
+                                            Assert.Equal(0, Server.Count("bob"))
+                                            Assert.Equal(bobs, File.ReadAllText(Mdat & "Bob.dat"))
                                             list.ToolStripButton1.PerformClick()
                                         End Sub)
         main.受信メール一覧表示ToolStripMenuItem.PerformClick()
 
         Assert.Equal(1, Server.Count("alice"))
-        Assert.Equal(1, Server.Count("bob"))
         Dim kept As String() = File.ReadAllLines(Mdat & "Alice.dat")
         Assert.DoesNotContain(kept, Function(line) line.Contains("テスト"))
         Assert.EndsWith("@@@link@@@hanako@example.com", kept.Single(Function(line) line.Contains("@@@")))
+    End Sub
+
+    Private Shared Sub DeleteBobs(ByVal list As EarthChecker_Mail)
+        list.ListView1.Items.Cast(Of ListViewItem)().Single(Function(row) row.SubItems(5).Text = "Bob").Selected = True
+        list.選択中のメールをサーバから削除するToolStripMenuItem.PerformClick()
     End Sub
 
     <Fact>
