@@ -40,7 +40,8 @@ Public Class EarthChecker_B
 
         Me.TransparencyKey = Color.Black
 
-        Dim bm2 As New Bitmap("C:\Documents and Settings\lantalin\デスクトップ\画像\Earth\" & ImgFileName2)
+        ' The frames are EarthChecker's, in the program's system/globe folder.
+        Dim bm2 As New Bitmap(EarthChecker.GetAppPath() & "/system/globe/" & ImgFileName2)
         bm2.MakeTransparent(Color.Black)
 
         Dim pict2 As Graphics = PictureBox1.CreateGraphics

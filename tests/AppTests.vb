@@ -108,6 +108,14 @@ Public Class AppTests
     End Sub
 
     <Fact>
+    Public Sub SecondGlobeDrawsTheFramesOfTheProgramFolder()
+        Dim globe As New EarthChecker_B
+        globe.Show()
+        Application.DoEvents()
+        GetType(EarthChecker_B).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(globe, {globe.Timer1, EventArgs.Empty})
+    End Sub
+
+    <Fact>
     Public Sub ExitHidesTheTrayIconAndClosesTheProgram()
         WriteIni("", "StartingChk=0" & vbCrLf)
         Dim main As EarthChecker = StartMain()
