@@ -9,14 +9,12 @@ Imports System.Net.Sockets
 ''' </summary>
 Public Class EarthChecker
 
-    Dim mousePoint As System.Drawing.Point
     Dim player As SoundPlayer = Nothing
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ' 変数作成
     Dim NowUnDisp As Integer
     Dim PicCnt As Integer
     Dim FirstFlg As Boolean
-    Dim NowTimer As Integer
     Dim MailDataFile As String
     Dim EARTHCHECKINI As String
     Dim GLOBEFILEPATH As String
@@ -24,8 +22,6 @@ Public Class EarthChecker
     Dim ConnectErr1 As String
     Dim MAILGETDLLPATH As String
     Dim DownloadMailData As String
-    Dim MailGetData As String
-    Dim EarthOpenFirst As Boolean
 
 
     ''' <summary>
@@ -124,7 +120,6 @@ Public Class EarthChecker
         End If
 
         GlobalNewMailCnt = 0      ' 新着MAIL格納用
-        NowTimer = 0
         ' POP message numbers start at 1, so each account's next-message counter starts there.
         GetMailCnt1 = 1
         GetMailCnt2 = 1
@@ -138,7 +133,6 @@ Public Class EarthChecker
         ' Mail files for every account and the header file share the mdat folder.
         ' MailDataClearProc wipes that folder.
         MailDataFile = GetAppPath() & "\system\mdat\"
-        MailGetData = GetAppPath() & "\system\mdat\"
         EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
         ' New Bitmap opens the frame files outside the framework's file streams, where Mono maps no
         ' backslashes; Windows takes slashes as well.
@@ -153,7 +147,6 @@ Public Class EarthChecker
         ' here.
         Call GetINIDataProc()
 
-        EarthOpenFirst = True
         GetNewMail = False
 
         ' Hidden and off-screen before being shown, so the globe never appears in place before
@@ -351,15 +344,8 @@ Public Class EarthChecker
         Dim Info5 As String
         Dim NowMailCnt As Integer
         Dim MsgStrCnt As Integer
-        Dim GetAllNewMail As String
         Dim ToolMessage As String
-        Dim SelectFolder As String
-        Dim ToolTipMes As String
-        Dim WavSet As String
-        Dim UnDisp As String
 
-        SelectFolder = ""
-        ToolTipMes = ""
         NowMailCnt = 0
         ConnectErr1 = ""
         Info1 = ""
@@ -508,14 +494,9 @@ Public Class EarthChecker
     Private Function mCheckMain(ByVal mServer As String, ByVal mPort As Long, ByVal mUser As String, ByVal mPass As String, _
                                 ByVal mName As String, ByVal mApop As String) As Object
         Dim basp2
-        Dim ssssss
         Dim MailCnt As Long
-        Dim i As Integer
-        Dim HasErr As String
         Dim MailDataFold As String
         Dim SAVES As String
-        Dim MailGetHohou As String
-        Dim MailError As Integer
         Dim basp3
 
         MailCnt = 0
@@ -568,21 +549,12 @@ Public Class EarthChecker
     ''' </summary>
     Private Sub RevReadMailProc(ByVal ar As Object, ByVal txtIndex As Long, ByVal mName As String)
 
-        Dim MailDat As String
-
-
         Dim ret As String
-        Dim ret2
-        Dim i As Integer
-        Dim ss As String
-        Dim ssk As String
-        Dim sLen
         Dim sLenCnt As Long
         Dim SearchLen As Long
         Dim StrFrom As String
         Dim StrSbj As String
         Dim StrDt As String
-        Dim strBowl As String
         Dim MailData As String
         Dim retMail
         Dim MailCounts As Long
@@ -592,13 +564,10 @@ Public Class EarthChecker
         StrFrom = ""
         StrSbj = ""
         StrDt = ""
-        strBowl = ""
         MailData = ""
 
 
-        Dim File As String
         Dim FileName As String
-        Dim FileBody As String
 
         ret = ar
         MailName = MailDataFile
@@ -623,10 +592,6 @@ Public Class EarthChecker
         End If
         MailCounts = MailCounts - 1
 
-        Dim j As Integer
-
-        j = j + 1
-
         ' Only entries 0, 1, 2 and 4 are used; entry 3 is skipped.
         For sLenCnt = 0 To MailCounts
             Select Case sLenCnt
@@ -646,8 +611,6 @@ Public Class EarthChecker
                     ' date
                     SearchLen = InStr(Trim(retMail(sLenCnt)), ":")
                     StrDt = Mid(Trim(retMail(sLenCnt)), SearchLen + 1)
-
-                    strBowl = Mid(Trim(retMail(sLenCnt)), SearchLen + 1)
                 ' The date keeps its leading space because only the whole entry is trimmed, not
                 ' the part after the colon.
                 Case 4

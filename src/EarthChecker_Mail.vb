@@ -1,7 +1,6 @@
 Public Class EarthChecker_Mail
     Dim nodX As TreeNode
     Dim nodX2 As TreeNode
-    Dim nodX3 As TreeNode
     Dim ColorFlg As Boolean
     ''' <summary>
     ''' Running row index across all accounts while the combined list is filled. GetMAilDataProc
@@ -11,9 +10,7 @@ Public Class EarthChecker_Mail
     Dim ReadMailCnt As Integer
     Dim MailDataFile As String
     Dim EARTHCHECKINI As String
-    Dim GLOBEFILEPATH As String
     Dim DownloadMailData As String
-    Dim MailGetData As String
 
     ''' <summary>
     ''' Paths must be set before anything reads files. SetFormSize must run before SetFormPoint
@@ -23,9 +20,7 @@ Public Class EarthChecker_Mail
     Private Sub EarthChecker_Mail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Account files are <name>.dat in this folder, and View.html is written here too.
         MailDataFile = GetAppPath() & "\system\mdat\"
-        MailGetData = GetAppPath() & "\system\mdat\"
         EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
-        GLOBEFILEPATH = GetAppPath() & "\system\globe\"
         DownloadMailData = GetAppPath() & "\system\mdat\malheader.dat"
 
 
@@ -130,9 +125,8 @@ Public Class EarthChecker_Mail
 
     Private Function GetMAilDataProc(ByVal ReadName As String, ByVal nNo As Integer)
 
-        Dim st, baseSt As String
+        Dim st As String
         Dim ReadCnt As Integer = 0
-        Dim stGet As String
         Dim stTime As String = ""
         Dim stTitle As String = ""
         Dim stAddress As String = ""
@@ -140,8 +134,6 @@ Public Class EarthChecker_Mail
         Dim LoopCnt As Integer = 0
 
 
-        baseSt = ""
-        stGet = ""
 
         FileOpen(1, MailDataFile & ReadName & ".dat", OpenMode.Input)
 
@@ -278,17 +270,14 @@ Public Class EarthChecker_Mail
     ''' </summary>
     Private Sub GetMAilDataProc2(ByVal ReadName As String)
 
-        Dim st, baseSt As String
+        Dim st As String
         Dim ReadCnt As Integer = 0
-        Dim stGet As String
         Dim stTime As String = ""
         Dim stTitle As String = ""
         Dim stAddress As String = ""
         Dim ViewData As String = ""
         Dim LoopCnt As Integer = 0
 
-        baseSt = ""
-        stGet = ""
 
         '***SettingListView
 
@@ -745,7 +734,6 @@ Public Class EarthChecker_Mail
     Private Function MailDelProc(ByVal mServer As String, ByVal mPort As Long, ByVal mUser As String, ByVal mPass As String, ByVal mDelNo As Integer) As Boolean
         '** メール削除
         Dim Obj, Rce As Object
-        Dim ResCD As Long = 0
         Dim RcvCmd, MailFile, pPass As String
         Dim pServer As String = mServer & ":" & mPort
         Dim pUser As String = mUser
