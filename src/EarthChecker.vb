@@ -495,18 +495,13 @@ Public Class EarthChecker
                                 ByVal mName As String, ByVal mApop As String) As Object
         Dim basp2
         Dim MailCnt As Long
-        Dim MailDataFold As String
-        Dim SAVES As String
         Dim basp3
 
         MailCnt = 0
 
 
         Dim HostName As String = mServer & ":" & mPort
-        Dim UserID As String = mUser
         Dim PassWord As String = mPass
-        MailDataFold = "<" & MailDataFile
-        SAVES = "SAVEALL"
 
         ' When the account's APOP flag is "1", the password goes to RcvMail with an "A " prefix.
         ' Any other value sends it unchanged.
@@ -515,7 +510,7 @@ Public Class EarthChecker
         End If
 
         basp2 = CreateObject("basp21")
-        basp3 = basp2.RcvMail(HostName, UserID, PassWord, SAVES, MailDataFold)
+        basp3 = basp2.RcvMail(HostName, mUser, PassWord, "SAVEALL", "<" & MailDataFile)
 
         ' How many Mail?
         Dim vLen
@@ -549,7 +544,6 @@ Public Class EarthChecker
     ''' </summary>
     Private Sub RevReadMailProc(ByVal ar As Object, ByVal txtIndex As Long, ByVal mName As String)
 
-        Dim ret As String
         Dim sLenCnt As Long
         Dim SearchLen As Long
         Dim StrFrom As String
@@ -558,7 +552,6 @@ Public Class EarthChecker
         Dim MailData As String
         Dim retMail
         Dim MailCounts As Long
-        Dim MailName As String
         Dim MailHeaders As String
 
         StrFrom = ""
@@ -566,18 +559,10 @@ Public Class EarthChecker
         StrDt = ""
         MailData = ""
 
-
-        Dim FileName As String
-
-        ret = ar
-        MailName = MailDataFile
-
-        ' The field list order fixes the order of entries in retMail.
-        FileName = "subject:from:date:nofile:"
-
         Dim basp2
         basp2 = CreateObject("basp21")
-        retMail = basp2.ReadMail(ret, FileName, MailName)
+        ' The field list order fixes the order of entries in retMail.
+        retMail = basp2.ReadMail(ar, "subject:from:date:nofile:", MailDataFile)
 
 
         Dim vLen

@@ -734,13 +734,10 @@ Public Class EarthChecker_Mail
     Private Function MailDelProc(ByVal mServer As String, ByVal mPort As Long, ByVal mUser As String, ByVal mPass As String, ByVal mDelNo As Integer) As Boolean
         '** メール削除
         Dim Obj, Rce As Object
-        Dim RcvCmd, MailFile, pPass As String
-        Dim pServer As String = mServer & ":" & mPort
-        Dim pUser As String = mUser
+        Dim RcvCmd As String
 
         '** 接続先設定
-        pPass = mPass
-        MailFile = MailDataFile
+        Dim pServer As String = mServer & ":" & mPort
 
         '** メール指定データ具体化
         RcvCmd = "SAVD " & mDelNo
@@ -749,7 +746,7 @@ Public Class EarthChecker_Mail
 
         Obj = CreateObject("basp21")
 
-        Rce = Obj.RcvMail(pServer, pUser, pPass, RcvCmd, MailFile)
+        Rce = Obj.RcvMail(pServer, mUser, mPass, RcvCmd, MailDataFile)
 
         ' RcvMail gives back an array only when the message was deleted.
         MailDelProc = IsArray(Rce)
