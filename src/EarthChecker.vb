@@ -585,12 +585,12 @@ Public Class EarthChecker
                     SearchLen = InStr(Trim(retMail(sLenCnt)), ":")
                     ' Each value is the text after the first ":". With no colon, InStr gives 0 and
                     ' Mid from 1 keeps the whole entry.
-                    StrFrom = Trim(Mid(Trim(retMail(sLenCnt)), SearchLen + 1))
+                    StrSbj = Trim(Mid(Trim(retMail(sLenCnt)), SearchLen + 1))
                 Case 1
                     ' from
                     SearchLen = InStr(Trim(retMail(sLenCnt)), ":")
-                    StrSbj = Mid(Trim(retMail(sLenCnt)), SearchLen + 1)
-                    StrSbj = Trim(StrSbj)
+                    StrFrom = Mid(Trim(retMail(sLenCnt)), SearchLen + 1)
+                    StrFrom = Trim(StrFrom)
 
                 Case 2
                     ' date
@@ -605,11 +605,11 @@ Public Class EarthChecker
             End Select
         Next
 
-        ' Record layout: date, StrFrom and StrSbj joined by "@@@" inside <mHEAD>, then the body
+        ' Record layout: date, StrSbj and StrFrom joined by "@@@" inside <mHEAD>, then the body
         ' inside <mBODY>. Line breaks are LF then CR.
         MailHeaders = "<mHEAD>" & vbLf & vbCr & StrDt
-        MailHeaders = MailHeaders & "@@@" & StrFrom
-        MailHeaders = MailHeaders & "@@@" & StrSbj & vbLf & vbCr & "</mHEAD>"
+        MailHeaders = MailHeaders & "@@@" & StrSbj
+        MailHeaders = MailHeaders & "@@@" & StrFrom & vbLf & vbCr & "</mHEAD>"
         MailHeaders = MailHeaders & vbLf & vbCr & "<mBODY>" & vbLf & vbCr & MailData & vbLf & vbCr & "</mBODY>"
 
         ' Append mode, so records from several checks accumulate until MailDataClearProc empties
