@@ -15,7 +15,7 @@ Public Class EarthChecker
     Dim NowUnDisp As Integer
     Dim PicCnt As Integer
     Dim FirstFlg As Boolean
-    Dim MailDataFile As String
+    Dim MailDataFolder As String
     Dim EARTHCHECKINI As String
     Dim GLOBEFILEPATH As String
     ' The receive errors of the running check, one line per account, shown in a balloon at its end.
@@ -132,7 +132,7 @@ Public Class EarthChecker
 
         ' Mail files for every account and the header file share the mdat folder.
         ' MailDataClearProc wipes that folder.
-        MailDataFile = GetAppPath() & "\system\mdat\"
+        MailDataFolder = GetAppPath() & "\system\mdat\"
         EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
         ' New Bitmap opens the frame files outside the framework's file streams, where Mono maps no
         ' backslashes; Windows takes slashes as well.
@@ -209,14 +209,14 @@ Public Class EarthChecker
     ''' malheader.dat. Each new file holds a single empty line.
     ''' </summary>
     Private Sub MailDataClearProc()
-        Kill(MailDataFile & "*.*")
+        Kill(MailDataFolder & "*.*")
         ' ファイルを上書きで開く
 
         If GlobalAcountSrv1 <> "" Then
             ' The file name is the account's display name. Two accounts with the same name share
             ' one file. File number 1 is opened and closed within each block, so the blocks never
             ' overlap.
-            FileOpen(1, MailDataFile & GlobalAcountName1 & ".dat", OpenMode.Output)
+            FileOpen(1, MailDataFolder & GlobalAcountName1 & ".dat", OpenMode.Output)
 
             ' ファイルを閉じる
             PrintLine(1)
@@ -224,7 +224,7 @@ Public Class EarthChecker
         End If
 
         If GlobalAcountSrv2 <> "" Then
-            FileOpen(1, MailDataFile & GlobalAcountName2 & ".dat", OpenMode.Output)
+            FileOpen(1, MailDataFolder & GlobalAcountName2 & ".dat", OpenMode.Output)
 
             ' ファイルを閉じる
             PrintLine(1)
@@ -232,7 +232,7 @@ Public Class EarthChecker
         End If
 
         If GlobalAcountSrv3 <> "" Then
-            FileOpen(1, MailDataFile & GlobalAcountName3 & ".dat", OpenMode.Output)
+            FileOpen(1, MailDataFolder & GlobalAcountName3 & ".dat", OpenMode.Output)
 
             ' ファイルを閉じる
             PrintLine(1)
@@ -240,7 +240,7 @@ Public Class EarthChecker
         End If
 
         If GlobalAcountSrv4 <> "" Then
-            FileOpen(1, MailDataFile & GlobalAcountName4 & ".dat", OpenMode.Output)
+            FileOpen(1, MailDataFolder & GlobalAcountName4 & ".dat", OpenMode.Output)
 
             ' ファイルを閉じる
             PrintLine(1)
@@ -248,7 +248,7 @@ Public Class EarthChecker
         End If
 
         If GlobalAcountSrv5 <> "" Then
-            FileOpen(1, MailDataFile & GlobalAcountName5 & ".dat", OpenMode.Output)
+            FileOpen(1, MailDataFolder & GlobalAcountName5 & ".dat", OpenMode.Output)
 
             ' ファイルを閉じる
             PrintLine(1)
@@ -510,7 +510,7 @@ Public Class EarthChecker
         End If
 
         basp2 = CreateObject("basp21")
-        basp3 = basp2.RcvMail(HostName, mUser, PassWord, "SAVEALL", "<" & MailDataFile)
+        basp3 = basp2.RcvMail(HostName, mUser, PassWord, "SAVEALL", "<" & MailDataFolder)
 
         ' How many Mail?
         Dim vLen
@@ -562,7 +562,7 @@ Public Class EarthChecker
         Dim basp2
         basp2 = CreateObject("basp21")
         ' The field list order fixes the order of entries in retMail.
-        retMail = basp2.ReadMail(ar, "subject:from:date:nofile:", MailDataFile)
+        retMail = basp2.ReadMail(ar, "subject:from:date:nofile:", MailDataFolder)
 
 
         Dim vLen
@@ -614,7 +614,7 @@ Public Class EarthChecker
 
         ' Append mode, so records from several checks accumulate until MailDataClearProc empties
         ' the file.
-        FileOpen(1, MailDataFile & mName & ".dat", OpenMode.Append)
+        FileOpen(1, MailDataFolder & mName & ".dat", OpenMode.Append)
 
         PrintLine(1, MailHeaders)
         FileClose(1)

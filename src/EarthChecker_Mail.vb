@@ -8,7 +8,7 @@ Public Class EarthChecker_Mail
     ''' cleared before a full refill.
     ''' </summary>
     Dim ReadMailCnt As Integer
-    Dim MailDataFile As String
+    Dim MailDataFolder As String
     Dim EARTHCHECKINI As String
     Dim DownloadMailData As String
 
@@ -19,7 +19,7 @@ Public Class EarthChecker_Mail
     ''' </summary>
     Private Sub EarthChecker_Mail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Account files are <name>.dat in this folder, and View.html is written here too.
-        MailDataFile = GetAppPath() & "\system\mdat\"
+        MailDataFolder = GetAppPath() & "\system\mdat\"
         EARTHCHECKINI = GetAppPath() & "\system\_eChecker.ini"
         DownloadMailData = GetAppPath() & "\system\mdat\malheader.dat"
 
@@ -135,7 +135,7 @@ Public Class EarthChecker_Mail
 
 
 
-        FileOpen(1, MailDataFile & ReadName & ".dat", OpenMode.Input)
+        FileOpen(1, MailDataFolder & ReadName & ".dat", OpenMode.Input)
 
         While Not EOF(1)
 
@@ -284,7 +284,7 @@ Public Class EarthChecker_Mail
 
         Call SettingListViewProc()
 
-        FileOpen(1, MailDataFile & ReadName & ".dat", OpenMode.Input)
+        FileOpen(1, MailDataFolder & ReadName & ".dat", OpenMode.Input)
 
         While Not EOF(1)
 
@@ -416,11 +416,11 @@ Public Class EarthChecker_Mail
         ' On Error Resume Next covers the rest of this procedure, so a failed read or delete does
         ' not stop it. A failed copy or open of the copy leaves the account file as it is.
         On Error Resume Next
-        System.IO.File.Copy(MailDataFile & DelAcount & ".dat", MailDataFile & DelAcount & "_Del.dat", True)
+        System.IO.File.Copy(MailDataFolder & DelAcount & ".dat", MailDataFolder & DelAcount & "_Del.dat", True)
 
-        FileOpen(2, MailDataFile & DelAcount & "_Del.dat", OpenMode.Input)
+        FileOpen(2, MailDataFolder & DelAcount & "_Del.dat", OpenMode.Input)
 
-        If Err.Number = 0 Then FileOpen(1, MailDataFile & DelAcount & ".dat", OpenMode.Output)
+        If Err.Number = 0 Then FileOpen(1, MailDataFolder & DelAcount & ".dat", OpenMode.Output)
 
         While Err.Number = 0 AndAlso Not EOF(2)
             st = LineInput(2)
@@ -467,7 +467,7 @@ Public Class EarthChecker_Mail
         FileClose(2)
         FileClose(1)
 
-        System.IO.File.Delete(MailDataFile & DelAcount & "_Del.dat")
+        System.IO.File.Delete(MailDataFolder & DelAcount & "_Del.dat")
 
         ' The list was cleared at the start. Rebuilding the tree refills it from every account and
         ' refreshes the counts.
@@ -706,7 +706,7 @@ Public Class EarthChecker_Mail
         'Selectモードかどうか判定
         If ListView1.SelectedItems.Count = 0 Then Return
 
-        FileOpen(1, MailDataFile & ViewFile, OpenMode.Output)
+        FileOpen(1, MailDataFolder & ViewFile, OpenMode.Output)
 
         lstItem = ListView1.SelectedItems(0)
         st = lstItem.SubItems(4).Text
@@ -717,7 +717,7 @@ Public Class EarthChecker_Mail
         FileClose(1)
 
         ToolStripButton2.Text = "アカウント:" & lstItem.SubItems(5).Text & " | 送信日時:" & lstItem.SubItems(3).Text & " | 件名:" & lstItem.SubItems(1).Text & " | 送信元:" & lstItem.SubItems(2).Text
-        WebBrowser1.Navigate(MailDataFile & ViewFile)
+        WebBrowser1.Navigate(MailDataFolder & ViewFile)
 
         ToolStripStatusLabel1.Text = lstItem.SubItems(1).Text
         Me.Text = lstItem.SubItems(1).Text & " -【受信メール一覧表示】"
@@ -746,7 +746,7 @@ Public Class EarthChecker_Mail
 
         Obj = CreateObject("basp21")
 
-        Rce = Obj.RcvMail(pServer, mUser, mPass, RcvCmd, MailDataFile)
+        Rce = Obj.RcvMail(pServer, mUser, mPass, RcvCmd, MailDataFolder)
 
         ' RcvMail gives back an array only when the message was deleted.
         MailDelProc = IsArray(Rce)
