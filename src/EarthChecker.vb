@@ -493,9 +493,9 @@ Public Class EarthChecker
     ''' </summary>
     Private Function mCheckMain(ByVal mServer As String, ByVal mPort As Long, ByVal mUser As String, ByVal mPass As String, _
                                 ByVal mName As String, ByVal mApop As String) As Object
-        Dim basp2
+        Dim basp
         Dim MailCnt As Long
-        Dim basp3
+        Dim MailFiles
 
         MailCnt = 0
 
@@ -509,19 +509,19 @@ Public Class EarthChecker
             PassWord = "A " & PassWord
         End If
 
-        basp2 = CreateObject("basp21")
-        basp3 = basp2.RcvMail(HostName, mUser, PassWord, "SAVEALL", "<" & MailDataFolder)
+        basp = CreateObject("basp21")
+        MailFiles = basp.RcvMail(HostName, mUser, PassWord, "SAVEALL", "<" & MailDataFolder)
 
         ' How many Mail?
         Dim vLen
         ' A non-array result means nothing was received. GetNewMail is left untouched and 0 is
         ' returned. A text result is RcvMail's error message, kept for the balloon.
-        If IsArray(basp3) Then
-            For Each vLen In basp3
+        If IsArray(MailFiles) Then
+            For Each vLen In MailFiles
                 MailCnt = MailCnt + 1
             Next
         Else
-            If basp3 IsNot Nothing Then ConnectErr1 = ConnectErr1 & mName & " : " & basp3 & vbLf
+            If MailFiles IsNot Nothing Then ConnectErr1 = ConnectErr1 & mName & " : " & MailFiles & vbLf
             MailCnt = 0
             Return MailCnt
         End If
@@ -533,7 +533,7 @@ Public Class EarthChecker
 
         Dim ee As Integer
         For ee = 0 To MailCnt
-            RevReadMailProc(basp3(ee), ee, mName)
+            RevReadMailProc(MailFiles(ee), ee, mName)
         Next
         mCheckMain = MailCnt + 1
 
@@ -542,7 +542,7 @@ Public Class EarthChecker
     ''' Reads subject, from and date plus one more item from one received mail, then appends a
     ''' record to &lt;mName&gt;.dat.
     ''' </summary>
-    Private Sub RevReadMailProc(ByVal ar As Object, ByVal txtIndex As Long, ByVal mName As String)
+    Private Sub RevReadMailProc(ByVal MailFile As Object, ByVal txtIndex As Long, ByVal mName As String)
 
         Dim sLenCnt As Long
         Dim SearchLen As Long
@@ -559,10 +559,10 @@ Public Class EarthChecker
         StrDt = ""
         MailData = ""
 
-        Dim basp2
-        basp2 = CreateObject("basp21")
+        Dim basp
+        basp = CreateObject("basp21")
         ' The field list order fixes the order of entries in retMail.
-        retMail = basp2.ReadMail(ar, "subject:from:date:nofile:", MailDataFolder)
+        retMail = basp.ReadMail(MailFile, "subject:from:date:nofile:", MailDataFolder)
 
 
         Dim vLen
