@@ -29,7 +29,7 @@ Public Class EarthChecker
     ''' Load. CheckTimer is in seconds, so the default "1" gives Timer2 an interval of 1000 ms. A
     ''' value of "0" would give 0, which Timer.Interval rejects.
     ''' </summary>
-    Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub EarthChecker_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If FirstFlg = True Then
             Timer1.Interval = GlobalTimer
             Timer2.Interval = Val(GlobalChkTimer) * 1000
@@ -103,7 +103,7 @@ Public Class EarthChecker
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub EarthChecker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Dim Icons As Icon
 
@@ -172,7 +172,7 @@ Public Class EarthChecker
         Application.DoEvents()
         ' Mono raises no Activated where no window manager activates the shown globe; the first
         ' activation's timer setup runs here then, and FirstFlg keeps it to once.
-        Call Form1_Activated(Me, e)
+        Call EarthChecker_Activated(Me, e)
         PicCnt = 1
 
         ' Tray icon files are read from system\ico. A missing file throws from Load.
@@ -728,7 +728,7 @@ Public Class EarthChecker
 
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove, MyBase.MouseMove
+    Private Sub EarthChecker_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove, MyBase.MouseMove
 
     End Sub
 
