@@ -471,7 +471,7 @@ Public Class EarthChecker
         End If
         Call TaskMenuEnabled(True)
 
-        NotifyIcon1.Text = "地球儀 De メールチェッカー"
+        NotifyIcon1.Text = GlobalTitle
 
         If ConnectErr1 <> "" Then
 
